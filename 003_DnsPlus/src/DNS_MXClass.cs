@@ -27,5 +27,7 @@ namespace DnsPlus
         [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispId(1610809349)]
         public virtual extern void MX_Query([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] ref string DNS_Addr, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string Domain_Addr);
+        public virtual extern event DnsPlus.__DNS_MX_RecordFoundEventHandler RecordFound;
+        public virtual extern event DnsPlus.__DNS_MX_ErrorEventHandler Error;
     }
 }
