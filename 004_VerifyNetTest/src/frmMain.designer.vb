@@ -1,5 +1,24 @@
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+	Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
+	Friend WithEvents DefaultLookAndFeel1 As DevExpress.LookAndFeel.DefaultLookAndFeel
+	Friend WithEvents Panel1 As System.Windows.Forms.Panel
+	Friend WithEvents Slider1 As System.Windows.Forms.TrackBar
+	Friend WithEvents Button1 As System.Windows.Forms.Button
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents cboDomainName As System.Windows.Forms.ComboBox
+	Friend WithEvents lblThreads As System.Windows.Forms.Label
+	Friend WithEvents Bar2 As DevExpress.XtraBars.Bar
+	Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+	Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+	Friend WithEvents Bar3 As DevExpress.XtraBars.Bar
+	Friend WithEvents BarSubItem7 As DevExpress.XtraBars.BarSubItem
+	Friend WithEvents BarButtonItem30 As DevExpress.XtraBars.BarButtonItem
+	Friend WithEvents BarButtonItem31 As DevExpress.XtraBars.BarButtonItem
+	Friend WithEvents BarSubItem9 As DevExpress.XtraBars.BarSubItem
 	Friend WithEvents BarButtonItem35 As DevExpress.XtraBars.BarButtonItem
 	Friend WithEvents BarSubItem3 As DevExpress.XtraBars.BarSubItem
 	Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem

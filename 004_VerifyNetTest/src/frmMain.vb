@@ -3,6 +3,15 @@ Partial Public Class frmMain
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+    End Sub
+
     ''' <summary>
     ''' Declares the controls of the main window: toolbar buttons and menus, text editor settings,
     ''' two timers, docked panels with a splitter, a progress list and an address tree. Each field
@@ -73,4 +82,26 @@ Partial Public Class frmMain
     Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
 
 #End Region
+
+    ''' <summary>
+    ''' The status timers run from the moment the window opens.
+    ''' </summary>
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Timer1.Start()
+        Timer2.Start()
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        sbTime.Caption = Now.ToLongTimeString()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the thread count chosen on the slider, the rows of the progress list and the
+    ''' addresses collected.
+    ''' </summary>
+    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
+        lblThreads.Text = "Threads: " & Slider1.Value
+        sbCheckedEmails.Caption = "Checked: " & lvProgress.Items.Count
+        sbValidEmails.Caption = "Valid: " & lvEmails.Nodes.Count
+    End Sub
 End Class
