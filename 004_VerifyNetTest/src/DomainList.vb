@@ -115,8 +115,7 @@ Public Class DomainList
     End Sub
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
-        ' On Error Resume Next means a failure to delete the file is ignored and SaveList still
-        ' runs.
+        ' On Error Resume Next means a failure to delete the file is ignored.
         On Error Resume Next
         If lstDomains.SelectedIndex = -1 Then
             Exit Sub
@@ -124,6 +123,7 @@ Public Class DomainList
         lstDomains.Items.RemoveAt(lstDomains.SelectedIndex)
         If lstDomains.Items.Count = 0 Then
             Kill(Application.StartupPath & "\domains.txt")
+            Exit Sub
         End If
         SaveList()
     End Sub

@@ -89,6 +89,27 @@ Partial Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Timer1.Start()
         Timer2.Start()
+        LoadDomainNames()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the domain list editor; the names it saved are listed again once it closes.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Using Editor As New DomainList
+            Editor.ShowDialog(Me)
+        End Using
+        LoadDomainNames()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the names of domains.txt beside the program, one a line, as DomainList saves them.
+    ''' </summary>
+    Private Sub LoadDomainNames()
+        cboDomainName.Items.Clear()
+        If System.IO.File.Exists(Application.StartupPath & "\domains.txt") Then
+            cboDomainName.Items.AddRange(System.IO.File.ReadAllLines(Application.StartupPath & "\domains.txt"))
+        End If
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
