@@ -302,22 +302,22 @@ Public Class DnsQuery
         'Answer RR's|2 Bytes|Number of answer records
         'Authority RR|2 Bytes|Number of authority records
         'Additional RR|2 Bytes|Number of additional resource records
-        ReDim makeHeader(11)
-        makeHeader(0) = 59
-        makeHeader(1) = 32
+        Dim bytHeader(11) As Byte
+        bytHeader(0) = 59
+        bytHeader(1) = 32
         ' Flag bytes 1,0 ask the server to recurse. Bytes 4-5 give a question count of 1, matching
         ' the single question makeQuery builds.
-        makeHeader(2) = 1
-        makeHeader(3) = 0
-        makeHeader(4) = 0
-        makeHeader(5) = 1
-        makeHeader(6) = 0
-        makeHeader(7) = 0
-        makeHeader(8) = 0
-        makeHeader(9) = 0
-        makeHeader(10) = 0
-        makeHeader(11) = 0
-
+        bytHeader(2) = 1
+        bytHeader(3) = 0
+        bytHeader(4) = 0
+        bytHeader(5) = 1
+        bytHeader(6) = 0
+        bytHeader(7) = 0
+        bytHeader(8) = 0
+        bytHeader(9) = 0
+        bytHeader(10) = 0
+        bytHeader(11) = 0
+        Return bytHeader
     End Function
 
     ''' <summary>
