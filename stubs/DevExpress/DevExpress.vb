@@ -1,7 +1,7 @@
 ' Stand-in for the DevExpress WinForms controls (XtraBars, XtraEditors, XtraTreeList, LookAndFeel
 ' and Utils), which no registry serves here. It holds only the types, members and enum values that
-' 004's designer code uses: properties keep what is set, collections keep what is added, TreeList
-' and BarDockControl are plain controls, and no bars are drawn.
+' 004's designer code and frmMain's Timer2 use: properties keep what is set, collections keep what
+' is added, TreeList and BarDockControl are plain controls, and no bars are drawn.
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
