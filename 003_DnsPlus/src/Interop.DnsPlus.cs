@@ -57,7 +57,8 @@ namespace DnsPlus
 				System.Threading.Monitor.Enter(this);
 				try
 				{
-					int nSinkCount = m_aEventSinkHelpers.Count;
+					// After the last remove the list is gone, and there is nothing to detach.
+					int nSinkCount = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
 					
 					for (int nCount = 0; nCount < nSinkCount; nCount++)
 					{
@@ -120,7 +121,7 @@ namespace DnsPlus
 				System.Threading.Monitor.Enter(this);
 				try
 				{
-					int nSinkCount = m_aEventSinkHelpers.Count;
+					int nSinkCount = m_aEventSinkHelpers == null ? 0 : m_aEventSinkHelpers.Count;
 					
 					for (int nCount = 0; nCount < nSinkCount; nCount++)
 					{
@@ -153,6 +154,28 @@ namespace DnsPlus
 		
 		public void Dispose()
 		{
+			System.Threading.Monitor.Enter(this);
+			try
+			{
+				// Detaches every sink still advised and releases the connection point.
+				if (m_ConnectionPoint != null)
+				{
+					foreach (__DNS_MX_SinkHelper aSink in m_aEventSinkHelpers)
+					{
+						m_ConnectionPoint.Unadvise(aSink.m_dwCookie);
+					}
+					if (Marshal.IsComObject(m_ConnectionPoint))
+					{
+						Marshal.ReleaseComObject(m_ConnectionPoint);
+					}
+					m_ConnectionPoint = null;
+					m_aEventSinkHelpers = null;
+				}
+			}
+			finally
+			{
+				System.Threading.Monitor.Exit(this);
+			}
 			GC.SuppressFinalize(this);
 		}
 	}

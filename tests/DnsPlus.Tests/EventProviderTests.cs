@@ -74,6 +74,23 @@ namespace DnsPlus.Tests
         }
 
         [Fact]
+        public void Dispose_unadvises_every_sink_and_drops_the_connection_point()
+        {
+            var container = new FakeContainer();
+            var provider = new __DNS_MX_EventProvider(container);
+            provider.Error += (ref DNS_Error rc) => { };
+            provider.RecordFound += (ref Array rec) => { };
+            var first = container.Point;
+
+            provider.Dispose();
+
+            Assert.Equal(new[] { 1, 2 }, first.Unadvised);
+            Assert.Empty(first.Sinks);
+            provider.Error += (ref DNS_Error rc) => { };
+            Assert.Equal(2, container.Lookups.Count);
+        }
+
+        [Fact]
         public void Sinks_forward_calls_and_return_what_the_handler_writes()
         {
             var container = new FakeContainer();
