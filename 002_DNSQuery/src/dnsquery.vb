@@ -381,14 +381,15 @@ Partial Public Class DnsQuery
             ReDim FIBytes(FISize - 1)
 
             GetNetworkParams(FIBytes(0), FISize)
-            ' Offset 272 assumes the 32-bit FIXED_INFO layout. Two 132-byte name fields and two
-            ' 4-byte pointers precede the first DNS server's 16-byte address string.
-            strFixedInfo = Encoding.ASCII.GetString(FIBytes, 272, 16)
+            ' Two 132-byte name fields and two pointers, of 4 bytes in a 32-bit process and 8 in a
+            ' 64-bit one, precede the first DNS server's 16-byte address string, which ends at
+            ' its first NUL.
+            strFixedInfo = Encoding.ASCII.GetString(FIBytes, 264 + 2 * IntPtr.Size, 16).Split(Chr(0))(0)
             Return strFixedInfo
 
         Catch
             ' After the message box the function returns Nothing.
-            MsgBox("errO")
+            MsgBox("Could not read the default dns server from GetNetworkParams: " & Err.Description)
         End Try
     End Function
 
@@ -407,6 +408,9 @@ Partial Public Class DnsQuery
             If Err.Number = 10065 Then
                 ToTimer.Enabled = False
                 RaiseEvent Finished(msRequestID, "Coulnd not establish a connection with dns server", True)
+            Else
+                ToTimer.Enabled = False
+                RaiseEvent Finished(msRequestID, Err.Description, True)
             End If
         End Try
     End Sub
@@ -443,7 +447,7 @@ Partial Public Class DnsQuery
 
     Private Function makeQuery(ByVal strName As String, ByVal intType As Integer) As Byte()
         ' Builds QNAME as length-prefixed labels, followed by QTYPE and QCLASS.
-        Dim c As Integer, j As Integer, queryTotalLength As Integer, strParts() As String = strName.Split(CType(".", Char))
+        Dim c As Integer, j As Integer, queryTotalLength As Integer, strParts() As String = strName.TrimEnd(CType(".", Char)).Split(CType(".", Char))
 
         For c = 0 To strParts.Length - 1
             queryTotalLength += strParts(c).Length
@@ -558,9 +562,11 @@ Partial Public Class DnsQuery
     Private Sub ToTimer_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles ToTimer.Elapsed
 
         miTimeOutCounter += 1
-        ' The timer keeps ticking until this count is reached or a reply disables it.
+        ' The timer keeps ticking until this count is reached or a reply disables it. Dropping the
+        ' socket then detaches its handlers, so a late reply raises no second Finished.
         If miTimeOutCounter >= miTimeOutSetting Then
             ToTimer.Enabled = False
+            oUDP_Socket = Nothing
             RaiseEvent Finished(msRequestID, "Could not establish a connection with dns server, timed out while waiting to connect to server", True)
             Exit Sub
         End If
@@ -593,6 +599,7 @@ Partial Public Class DnsQuery
     End Sub
 
     Private Sub oUDP_Socket_onError(ByVal sMessage As String) Handles oUDP_Socket.onError
+        ToTimer.Enabled = False
         oUDP_Socket = Nothing
         RaiseEvent Finished(msRequestID, "Unknown error occurred", True)
     End Sub

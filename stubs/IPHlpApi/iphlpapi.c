@@ -1,7 +1,8 @@
 /*
  * Stand-in for GetNetworkParams of the Windows DLL IPHlpApi.dll, built as libIPHlpApi.so beside
- * DNSQuery.exe. It fills FIXED_INFO in the 32-bit layout that dnsquery.vb reads. The one DNS server
- * comes from the environment variable NAMESERVER, never from this machine's resolver settings.
+ * DNSQuery.exe. It fills FIXED_INFO in the process's own layout, as dnsquery.vb reads it. The one
+ * DNS server comes from the environment variable NAMESERVER, never from this machine's resolver
+ * settings.
  */
 #include <stddef.h>
 #include <stdint.h>
@@ -11,28 +12,28 @@
 #define ERROR_BUFFER_OVERFLOW 111
 #define ERROR_NO_DATA 232
 
-typedef struct {
-    uint32_t Next;
+typedef struct IP_ADDR_STRING {
+    struct IP_ADDR_STRING *Next;
     char IpAddress[16];
     char IpMask[16];
     uint32_t Context;
-} IP_ADDR_STRING32;
+} IP_ADDR_STRING;
 
 typedef struct {
     char HostName[132];
     char DomainName[132];
-    uint32_t CurrentDnsServer;
-    IP_ADDR_STRING32 DnsServerList;
+    IP_ADDR_STRING *CurrentDnsServer;
+    IP_ADDR_STRING DnsServerList;
     uint32_t NodeType;
     char ScopeId[260];
     uint32_t EnableRouting;
     uint32_t EnableProxy;
     uint32_t EnableDns;
-} FIXED_INFO32;
+} FIXED_INFO;
 
-_Static_assert(offsetof(FIXED_INFO32, DnsServerList.IpAddress) == 272, "32-bit FIXED_INFO layout");
+_Static_assert(offsetof(FIXED_INFO, DnsServerList.IpAddress) == 264 + 2 * sizeof(void *), "FIXED_INFO layout");
 
-uint32_t GetNetworkParams(FIXED_INFO32 *info, uint32_t *size)
+uint32_t GetNetworkParams(FIXED_INFO *info, uint32_t *size)
 {
     const char *server = getenv("NAMESERVER");
 

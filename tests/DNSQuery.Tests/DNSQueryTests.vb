@@ -23,13 +23,16 @@ Public Class DNSQueryTests
         End Using
     End Function
 
-    ''' <summary>Runs one query on its own and returns the message Finished reports.</summary>
+    ''' <summary>
+    ''' Runs one query on its own and returns the message Finished reports, after checking that
+    ''' no second Finished follows within the next 1.5 seconds.
+    ''' </summary>
     Private Shared Function Ask(ByVal Server As String) As String
         Dim Query As New Global.DNSQuery.DnsQuery
-        Dim Message As String = Nothing
+        Dim Messages As New Concurrent.ConcurrentQueue(Of String)
         Dim Done As New ManualResetEvent(False)
         AddHandler Query.Finished, Sub(Id As String, Text As String, Failed As Boolean)
-                                       Message = Text
+                                       Messages.Enqueue(Text)
                                        Done.Set()
                                    End Sub
         Query.Query = "verify.test"
@@ -38,8 +41,24 @@ Public Class DNSQueryTests
         Query.TimeOut = 1
         Query.GetDnsQuery()
         Assert.True(Done.WaitOne(5000))
-        Return Message
+        Thread.Sleep(1500)
+        Return Assert.Single(Messages)
     End Function
+
+    ''' <summary>
+    ''' Sends the first query Server receives back to its sender, changed by Change, after Delay
+    ''' milliseconds.
+    ''' </summary>
+    Private Shared Sub AnswerOnce(ByVal Server As UdpClient, ByVal Change As Action(Of Byte()), ByVal Delay As Integer)
+        Dim Answering As New Thread(Sub()
+                                        Dim Client As IPEndPoint = Nothing
+                                        Dim Reply() As Byte = Server.Receive(Client)
+                                        Change(Reply)
+                                        Thread.Sleep(Delay)
+                                        Server.Send(Reply, Reply.Length, Client)
+                                    End Sub)
+        Answering.Start()
+    End Sub
 
     <Fact>
     Public Sub Go_lists_the_mail_exchanges_and_their_address()
@@ -57,22 +76,28 @@ Public Class DNSQueryTests
     End Sub
 
     <Fact>
-    Public Sub A_server_that_never_answers_ends_in_a_timeout()
-        Using Silent As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.2"), 53))
+    Public Sub A_server_that_answers_too_late_ends_in_a_timeout()
+        Using Server As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.2"), 53))
+            AnswerOnce(Server, Sub(Reply) Reply(2) = Reply(2) Or CByte(&H80), 1500)
             Assert.Equal("Could not establish a connection with dns server, timed out while waiting to connect to server", Ask("127.0.0.2"))
         End Using
     End Sub
 
     <Fact>
+    Public Sub A_send_that_fails_is_reported_once()
+        Assert.Equal("Unknown error occurred", Ask("::1"))
+    End Sub
+
+    <Fact>
+    Public Sub The_default_name_server_is_its_address_alone()
+        Environment.SetEnvironmentVariable("NAMESERVER", "127.0.0.1")
+        Assert.Equal("127.0.0.1", New Global.DNSQuery.DnsQuery().GetDefaultNS())
+    End Sub
+
+    <Fact>
     Public Sub A_reply_to_another_query_is_refused()
         Using Server As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.3"), 53))
-            Dim Answering As New Thread(Sub()
-                                            Dim Client As IPEndPoint = Nothing
-                                            Dim Reply() As Byte = Server.Receive(Client)
-                                            Reply(0) = Reply(0) Xor CByte(&HFF)
-                                            Server.Send(Reply, Reply.Length, Client)
-                                        End Sub)
-            Answering.Start()
+            AnswerOnce(Server, Sub(Reply) Reply(0) = Reply(0) Xor CByte(&HFF), 0)
             Assert.Equal("Invalid response received from dns server", Ask("127.0.0.3"))
         End Using
     End Sub
