@@ -326,7 +326,7 @@ Public Class DnsQuery
     ''' 0,1, in indices 0..9.
     ''' </summary>
     Private Function makeQuery(ByVal strName As String, ByVal intType As Int32) As Byte()
-        Dim strParts() As String = strName.Split(".")
+        Dim strParts() As String = strName.TrimEnd(".").Split(".")
         Dim i, intQueryLen, intLoc As Int32
         For i = 0 To strParts.Length - 1
             intQueryLen = intQueryLen + strParts(i).Length
@@ -494,13 +494,14 @@ Public Class DnsQuery
     End Sub
 
     ''' <summary>
-    ''' Adds one tick per second. Once the count reaches TimeOut the timer stops and a timeout is
-    ''' reported.
+    ''' Adds one tick per second. Once the count reaches TimeOut the timer stops, the socket is
+    ''' dropped so that a late reply raises nothing, and a timeout is reported.
     ''' </summary>
     Private Sub ToTimer_Elapsed(ByVal sender As System.Object, ByVal e As System.Timers.ElapsedEventArgs) Handles ToTimer.Elapsed
         miTimeOutCounter = miTimeOutCounter + 1
         If miTimeOutCounter >= miTimeOutSetting Then
             ToTimer.Enabled = False
+            oUDP_Socket = Nothing
             RaiseEvent Finished(msRequestID, "Could not establish a connection with dns server, timed out while waiting to connect to server", True)
         End If
     End Sub
@@ -520,6 +521,7 @@ Public Class DnsQuery
     ''' generic text.
     ''' </summary>
     Private Sub oUDP_Socket_onError(ByVal sMessage As String) Handles oUDP_Socket.onError
+        ToTimer.Enabled = False
         oUDP_Socket = Nothing
         RaiseEvent Finished(msRequestID, "Unknown error occurred", True)
     End Sub

@@ -184,8 +184,9 @@ Option Explicit On
         End If
 
         
-        ' A fresh socket replaces the one made in the constructor, so each Connect starts on a new
-        ' connection.
+        ' A fresh socket replaces the one made in the constructor or by an earlier Connect, which is
+        ' closed first, so each Connect starts on a new connection.
+        If Not oSMTP Is Nothing Then oSMTP.Disconnect()
         oSMTP = New SDSocket
         ' The timer starts before the connect attempt, so a server that never sends its greeting
         ' still ends in SERVER_TIMED_OUT.
@@ -218,9 +219,8 @@ Public Function VerifyEmail(ByRef sEmail As String) As Boolean
 
     On Error GoTo ErrHnd
 
-        ' Once oSMTP has been set to Nothing after a disconnect, this line throws, and the handler
-        ' below leaves the result False.
-        If Not oSMTP.IsConnected Then Return False
+        ' Once oSMTP has been set to Nothing after a disconnect, there is no connection either.
+        If oSMTP Is Nothing OrElse Not oSMTP.IsConnected Then Return False
         msEmailToAdd = sEmail
         ' A syntactically rejected address is answered at once, inside this call, with
         ' INVALID_EMAIL_SYNTAX, and the function still returns True. True therefore means only
@@ -285,11 +285,14 @@ ErrHnd:
                     ErrorCheck()
                 End If
             ' Any reply to MAIL FROM completes the connection, whatever its code. The state stays
-            ' MailOK until VerifyEmail moves it to RcptOK.
+            ' MailOK until VerifyEmail moves it to RcptOK. After the RSET that follows a 554 to
+            ' RCPT TO, the rejected recipient is reported here, once the next one can be sent.
             Case SMTPCommands.MailOK
                 If bJustConnected = True Then
                     RaiseEvent Connected(msActiveXInstance)
                     bJustConnected = False
+                ElseIf iVerifiedStatus = EmailStatus.Invalid Then
+                    RaiseEvent AddressValidated(msActiveXInstance, False, ERROR_CODE.NO_ERROR, msEmailToAdd)
                 End If
             Case SMTPCommands.RcptOK
                 ' A 250 ends this recipient as valid. The state remains RcptOK, so the next
@@ -535,15 +538,17 @@ Private Sub CheckRecipError()
             mstrResponse = ""
             oTimer.Enabled = False
             miStep = 0
+            RaiseEvent AddressValidated(msActiveXInstance, False, ERROR_CODE.ACTION_NOT_TAKEN, msEmailToAdd)
             Disconnect()
         ElseIf mstrResponse.StartsWith("221") Then
             ' 221 means the server has ended the session, so both events are raised and the socket
-            ' reference is dropped.
+            ' is closed and dropped.
             mstrResponse = ""
             oTimer.Enabled = False
             miStep = 0
             RaiseEvent AddressValidated(msActiveXInstance, False, ERROR_CODE.ACTION_NOT_TAKEN, msEmailToAdd)
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.SERVER_ERROR)
+            oSMTP.Disconnect()
             oSMTP = Nothing
 
         Else

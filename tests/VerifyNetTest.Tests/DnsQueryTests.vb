@@ -6,12 +6,15 @@ Imports Xunit
 
 Public Class DnsQueryTests
 
-    ''' <summary>Sends one query and waits for Finished: its message and whether it failed.</summary>
-    Private Shared Function Ask(ByVal Query As DnsQuery, ByVal Name As String, ByVal Type As DnsQuery.QueryType, ByVal Server As String) As (Message As String, Failed As Boolean)
-        Dim Result As (Message As String, Failed As Boolean)
+    ''' <summary>
+    ''' Sends one query and waits for Finished: its message and whether it failed. Settle is how
+    ''' many milliseconds more to wait, checking that no second Finished follows.
+    ''' </summary>
+    Private Shared Function Ask(ByVal Query As DnsQuery, ByVal Name As String, ByVal Type As DnsQuery.QueryType, ByVal Server As String, Optional ByVal Settle As Integer = 0) As (Message As String, Failed As Boolean)
+        Dim Results As New Concurrent.ConcurrentQueue(Of (Message As String, Failed As Boolean))
         Dim Done As New ManualResetEvent(False)
         AddHandler Query.Finished, Sub(Id As String, Text As String, IsError As Boolean)
-                                       Result = (Text, IsError)
+                                       Results.Enqueue((Text, IsError))
                                        Done.Set()
                                    End Sub
         Query.Query = Name
@@ -19,7 +22,8 @@ Public Class DnsQueryTests
         Query.NameServer = Server
         Query.GetDnsQuery()
         Assert.True(Done.WaitOne(10000))
-        Return Result
+        Thread.Sleep(Settle)
+        Return Assert.Single(Results)
     End Function
 
     <Fact>
@@ -41,11 +45,22 @@ Public Class DnsQueryTests
         Assert.Equal(("No hostname/address was specified", True), Ask(New DnsQuery, "", DnsQuery.QueryType.MX, "127.0.0.1"))
         Assert.Equal(("No dns server was specified", True), Ask(New DnsQuery, "verify.test", DnsQuery.QueryType.MX, " "))
 
-        Using Silent As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.4"), 53))
+        Assert.Equal(("Unknown error occurred", True), Ask(New DnsQuery With {.TimeOut = 1}, "verify.test", DnsQuery.QueryType.MX, "::1", 2000))
+
+        ' The server answers only after the timeout.
+        Using Server As New UdpClient(New IPEndPoint(IPAddress.Parse("127.0.0.4"), 53))
+            Dim Answering As New Thread(Sub()
+                                            Dim Client As IPEndPoint = Nothing
+                                            Dim Reply() As Byte = Server.Receive(Client)
+                                            Reply(2) = Reply(2) Or CByte(&H80)
+                                            Thread.Sleep(2500)
+                                            Server.Send(Reply, Reply.Length, Client)
+                                        End Sub)
+            Answering.Start()
             Dim Clock As Stopwatch = Stopwatch.StartNew()
             Assert.Equal(("Could not establish a connection with dns server, timed out while waiting to connect to server", True),
-                         Ask(New DnsQuery With {.TimeOut = 2}, "verify.test", DnsQuery.QueryType.MX, "127.0.0.4"))
-            Assert.InRange(Clock.Elapsed.TotalSeconds, 1.5, 4)
+                         Ask(New DnsQuery With {.TimeOut = 2}, "verify.test", DnsQuery.QueryType.MX, "127.0.0.4", 1500))
+            Assert.InRange(Clock.Elapsed.TotalSeconds, 3, 5.5)
         End Using
     End Sub
 

@@ -57,6 +57,7 @@ Public Class TcpTests
         Assert.True(Disconnects.TryTake(Err, 5000))
         Assert.Equal(TCP.ERROR_CODE.SERVER_TIMED_OUT, Err)
         Assert.InRange(Clock.Elapsed.TotalSeconds, 1.5, 4)
+        Assert.False(Quitting.VerifyEmail("hoe@verify.test"))
     End Sub
 
     <Fact>
