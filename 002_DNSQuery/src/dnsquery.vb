@@ -404,12 +404,11 @@ Partial Public Class DnsQuery
             ToTimer.Enabled = True
             oUDP_Socket.UDP_Send(strServer, intPort, byteInf)
         Catch
+            ToTimer.Enabled = False
             ' 10065 is the Winsock host-unreachable code.
             If Err.Number = 10065 Then
-                ToTimer.Enabled = False
                 RaiseEvent Finished(msRequestID, "Coulnd not establish a connection with dns server", True)
             Else
-                ToTimer.Enabled = False
                 RaiseEvent Finished(msRequestID, Err.Description, True)
             End If
         End Try
