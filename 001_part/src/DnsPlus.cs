@@ -28,12 +28,12 @@ public unsafe class DnsPlus
         ushort c;
         int d = str.Length;
         c = 0;
-        if (Convert.ToBoolean(0 < d))
+        if (0 < d)
         {
             do
             {
-                *(c + pstr) = (sbyte)((byte)(str[c]));
-                c = (ushort)((int)c + 1);
+                *(c + pstr) = (sbyte)(byte)str[c];
+                c++;
             } while (!(c >= d));
         }
         *(d + pstr) = 0;
