@@ -12,11 +12,9 @@ namespace DnsPlus
 		
 		private void Init()
 		{
-			UCOMIConnectionPoint pIConnectionPoint = null;
 			Guid __uuidof__DNS_MX_Event = new Guid(0x4fcdc7d6, 0xb50a, 0x4be6, 0xa3, 0x45, 0xb3, 0xcd, 0x78, 0x59, 0x54, 0xa2);
 
-			m_ConnectionPointContainer.FindConnectionPoint(ref __uuidof__DNS_MX_Event, out pIConnectionPoint);
-		    this.m_ConnectionPoint = (UCOMIConnectionPoint) pIConnectionPoint;
+			m_ConnectionPointContainer.FindConnectionPoint(ref __uuidof__DNS_MX_Event, out m_ConnectionPoint);
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 			
 		}
@@ -29,8 +27,6 @@ namespace DnsPlus
 				System.Threading.Monitor.Enter(this);
 				try
 				{
-					int dwCookie = 0;
-					
 					// The connection point is looked up on the first add and again after the last
 					// remove.
 					if (m_ConnectionPoint == null)
@@ -41,8 +37,7 @@ namespace DnsPlus
 						
 					// Each handler gets its own sink and cookie, so Unadvise later detaches just
 					// that one. If Advise throws, the sink is never listed.
-					m_ConnectionPoint.Advise((object) aSink, out dwCookie);
-					aSink.m_dwCookie = dwCookie;
+					m_ConnectionPoint.Advise(aSink, out aSink.m_dwCookie);
 					aSink.m_ErrorDelegate = value;
 					m_aEventSinkHelpers.Add(aSink);
 					
@@ -97,8 +92,6 @@ namespace DnsPlus
 				System.Threading.Monitor.Enter(this);
 				try
 				{
-					int dwCookie = 0;
-					
 					if (m_ConnectionPoint == null)
 					{
 						Init();
@@ -106,8 +99,7 @@ namespace DnsPlus
 					
 					__DNS_MX_SinkHelper aSink = new __DNS_MX_SinkHelper();
 						
-					m_ConnectionPoint.Advise((object) aSink, out dwCookie);
-					aSink.m_dwCookie = dwCookie;
+					m_ConnectionPoint.Advise(aSink, out aSink.m_dwCookie);
 					aSink.m_RecordFoundDelegate = value;
 					m_aEventSinkHelpers.Add(aSink);
 				}
