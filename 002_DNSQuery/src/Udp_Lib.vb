@@ -9,7 +9,7 @@ Partial Public Class Udp_Lib
             UDP_Client.Send(Data, Data.Length, Host, Port)
             ' The receive thread starts only after Send returns. If Send throws, onError is raised
             ' and no receive thread is started.
-            Dim oThread As Object = New Thread(AddressOf GetData)
+            Dim oThread As New Thread(AddressOf GetData)
             oThread.Start()
         Catch Exc As Exception
             RaiseEvent onError(Exc.ToString)

@@ -230,8 +230,7 @@ Partial Public Class DnsQuery
     ''' </summary>
     Public Property ResponseTime() As Double
         Get
-            Dim LastTime As Double = mdResponseTime
-            Return LastTime
+            Return mdResponseTime
         End Get
         Set(ByVal Value As Double)
             mdResponseTime = Value
@@ -314,7 +313,6 @@ Partial Public Class DnsQuery
 
         ' Start with the DNS header
         Dim Answer As New DnsResponse
-        loc = 0
         ' The header is a fixed 12 bytes, and the question section starts right after it.
         loc = getHeader()
 
@@ -373,7 +371,7 @@ Partial Public Class DnsQuery
 
     Public Function GetDefaultNS() As String
         Try
-            Dim FIBytes() As Byte, FISize As Integer = 0, strFixedInfo As String, FixedInfo As Byte = 0
+            Dim FIBytes() As Byte, FISize As Integer = 0, FixedInfo As Byte = 0
 
             ' The first call, with a one-byte buffer, writes the required size into FISize. The
             ' second call fills the sized buffer.
@@ -384,8 +382,7 @@ Partial Public Class DnsQuery
             ' Two 132-byte name fields and two pointers, of 4 bytes in a 32-bit process and 8 in a
             ' 64-bit one, precede the first DNS server's 16-byte address string, which ends at
             ' its first NUL.
-            strFixedInfo = Encoding.ASCII.GetString(FIBytes, 264 + 2 * IntPtr.Size, 16).Split(Chr(0))(0)
-            Return strFixedInfo
+            Return Encoding.ASCII.GetString(FIBytes, 264 + 2 * IntPtr.Size, 16).Split(Chr(0))(0)
 
         Catch
             ' After the message box the function returns Nothing.
@@ -446,7 +443,7 @@ Partial Public Class DnsQuery
 
     Private Function makeQuery(ByVal strName As String, ByVal intType As Integer) As Byte()
         ' Builds QNAME as length-prefixed labels, followed by QTYPE and QCLASS.
-        Dim c As Integer, j As Integer, queryTotalLength As Integer, strParts() As String = strName.TrimEnd(CType(".", Char)).Split(CType(".", Char))
+        Dim c As Integer, queryTotalLength As Integer, strParts() As String = strName.TrimEnd("."c).Split("."c)
 
         For c = 0 To strParts.Length - 1
             queryTotalLength += strParts(c).Length
@@ -504,13 +501,13 @@ Partial Public Class DnsQuery
         ' intLoc points at the 2-byte TYPE, and each case moves past it to CLASS. Records are
         ' stepped over by their type's known layout, not by RDLENGTH.
         Select Case ToInt(byteData, intLoc)
-            Case 15 '.MX
+            Case QueryType.MX
                 intLoc += 2
                 Return getMXAnswer(intLoc, strAName)
-            Case 2 ' Normal .NS server
+            Case QueryType.NS
                 intLoc += 2
                 Return getNSAnswer(intLoc, strAName)
-            Case 1 ' Host
+            Case QueryType.Host
                 intLoc += 2
                 Return getHostAnswer(intLoc, strAName)
             Case Else
@@ -522,23 +519,17 @@ Partial Public Class DnsQuery
     Private Function getMXAnswer(ByRef intLoc As Integer, ByVal RName As String) As MXAnswer
         ' From CLASS come 2 bytes of class, 4 of TTL and 2 of RDLENGTH, so the preference is at
         ' +8.
-        Dim intPreference As Integer = ToInt(byteData, intLoc + 8), strTemp As String
+        Dim intPreference As Integer = ToInt(byteData, intLoc + 8)
 
         ' Skips class, TTL, RDLENGTH and the 2-byte preference to reach the exchange name.
         intLoc += 10
-        strTemp = getName(intLoc)
-
-        Return New MXAnswer(RName, strTemp, intPreference)
+        Return New MXAnswer(RName, getName(intLoc), intPreference)
     End Function
 
     Private Function getNSAnswer(ByRef intLoc As Integer, ByVal RName As String) As NSAnswer
-        Dim strTemp As String
-
         ' Skips class, TTL and RDLENGTH. The RDATA is the server name.
         intLoc += 8
-        strTemp = getName(intLoc)
-
-        Return New NSAnswer(RName, strTemp)
+        Return New NSAnswer(RName, getName(intLoc))
     End Function
 
     Private Function getHostAnswer(ByRef intLoc As Integer, ByVal RName As String) As HostAnswer
