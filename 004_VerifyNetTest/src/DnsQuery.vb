@@ -122,7 +122,6 @@ Public Class DnsQuery
     Private Sub ProcessDnsResponse()
         Dim i, intLoc As Int32
         Dim oLocalResp As New DnsResponse, oAnswers() As IAnswer
-        intLoc = 0
         ' Besides returning the question offset, getHeader fills the three section counts used
         ' below.
         intLoc = getHeader()
@@ -403,8 +402,7 @@ Public Class DnsQuery
     ''' other types intLoc stays on the type field.
     ''' </summary>
     Private Function getAnswer(ByRef intLoc As Int32) As IAnswer
-        Dim strName As String
-        strName = getName(intLoc)
+        Dim strName As String = getName(intLoc)
         Select Case ToInt(byteData, intLoc)
             Case QueryType.MX
                 intLoc = intLoc + 2
@@ -414,7 +412,7 @@ Public Class DnsQuery
                 Return getNSAnswer(intLoc, strName)
             Case QueryType.Host
                 intLoc = intLoc + 2
-                Return gethostanswer(intLoc, strName)
+                Return getHostAnswer(intLoc, strName)
             Case Else
                 Return New UnknownAnswer
         End Select
@@ -461,12 +459,9 @@ Public Class DnsQuery
     ''' +8 and the exchange name at +10. getName reads that name and leaves intLoc after the record.
     ''' </summary>
     Private Function getMXAnswer(ByRef intLoc As Int32, ByVal RName As String) As MXAnswer
-        Dim intMyPreference As Int32
-        Dim strMailExchange As String
-        intMyPreference = ToInt(byteData, intLoc + 8)
+        Dim intMyPreference As Int32 = ToInt(byteData, intLoc + 8)
         intLoc = intLoc + 10
-        strMailExchange = getName(intLoc)
-        getMXAnswer = New MXAnswer(RName, strMailExchange, intMyPreference)
+        getMXAnswer = New MXAnswer(RName, getName(intLoc), intMyPreference)
     End Function
 
     ''' <summary>
@@ -474,17 +469,15 @@ Public Class DnsQuery
     ''' name.
     ''' </summary>
     Private Function getNSAnswer(ByRef intLoc As Int32, ByVal RName As String) As NSAnswer
-        Dim strNS As String
         intLoc = intLoc + 8
-        strNS = getName(intLoc)
-        Return New NSAnswer(RName, strNS)
+        Return New NSAnswer(RName, getName(intLoc))
     End Function
 
     ''' <summary>
     ''' Assumes four bytes of record data, as for an IPv4 address. Adding 8 header bytes and 4
     ''' address bytes puts intLoc after the record, so the address starts 4 bytes back.
     ''' </summary>
-    Private Function gethostanswer(ByRef intLoc As Int32, ByVal RName As String) As HostAnswer
+    Private Function getHostAnswer(ByRef intLoc As Int32, ByVal RName As String) As HostAnswer
         intLoc = intLoc + 12
         Return New HostAnswer(RName, byteData, intLoc - 4)
     End Function
