@@ -385,7 +385,7 @@ Private Sub ErrorCheck()
             oSMTP.Disconnect()
             oSMTP = Nothing
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.INVALID_HOST_NAME)
-            iCommandID = 0
+            iCommandID = SMTPCommands.ConnectOK
         ElseIf Left(mstrResponse, 3) = "554" Then
             mstrResponse = ""
             oTimer.Enabled = False
@@ -413,7 +413,7 @@ Private Sub ErrorCheck()
             oSMTP.Disconnect()
             oSMTP = Nothing
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.SERVER_ERROR)
-            iCommandID = 0
+            iCommandID = SMTPCommands.ConnectOK
         ElseIf Left(mstrResponse, 3) = "451" Then
             mstrResponse = ""
             oTimer.Enabled = False
@@ -421,7 +421,7 @@ Private Sub ErrorCheck()
             oSMTP.Disconnect()
             oSMTP = Nothing
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.SERVER_ERROR)
-            iCommandID = 0
+            iCommandID = SMTPCommands.ConnectOK
         ElseIf Left(mstrResponse, 3) = "452" Then
             mstrResponse = ""
             oTimer.Enabled = False
@@ -429,7 +429,7 @@ Private Sub ErrorCheck()
             oSMTP.Disconnect()
             oSMTP = Nothing
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.ACTION_NOT_TAKEN)
-            iCommandID = 0
+            iCommandID = SMTPCommands.ConnectOK
         ElseIf mstrResponse.StartsWith("221") Then
             mstrResponse = ""
             oTimer.Enabled = False
@@ -437,7 +437,7 @@ Private Sub ErrorCheck()
             oSMTP.Disconnect()
             oSMTP = Nothing
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.SERVER_ERROR)
-            iCommandID = 0
+            iCommandID = SMTPCommands.ConnectOK
         Else
             mstrResponse = ""
             oTimer.Enabled = False
@@ -445,7 +445,7 @@ Private Sub ErrorCheck()
             oSMTP.Disconnect()
             oSMTP = Nothing
             RaiseEvent Disconnected(msActiveXInstance, ERROR_CODE.SERVER_ERROR)
-            iCommandID = 0
+            iCommandID = SMTPCommands.ConnectOK
         End If
 		Exit Sub
 		
@@ -573,7 +573,7 @@ ErrHnd:
 		
 	End Sub
 	
-    Private Sub Class_Initialize_Renamed()
+    Private Sub Class_Initialize()
 
         On Error GoTo ErrHnd
         
@@ -597,10 +597,10 @@ ErrHnd:
 	
 	Public Sub New()
 		MyBase.New()
-		Class_Initialize_Renamed()
+		Class_Initialize()
 	End Sub
 	
-	Private Sub Class_Terminate_Renamed()
+	Private Sub Class_Terminate()
 		On Error Resume Next
 		oSMTP.Disconnect()
 		oSMTP = Nothing
@@ -633,15 +633,14 @@ ErrHnd:
     End Function
 	
 	''' <summary>
-	''' Runs once a second while enabled. miTimeOut is compared with ServerTO as a number. After
-	''' ServerTO plus one ticks without a reply, the socket is closed and Disconnected is raised
-	''' with SERVER_TIMED_OUT.
+	''' Runs once a second while enabled. After ServerTO plus one ticks without a reply, the socket
+	''' is closed and Disconnected is raised with SERVER_TIMED_OUT.
 	''' </summary>
 	Private Sub oTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles oTimer.Elapsed
         On Error GoTo ErrHnd
 
-        miTimeOut = CShort(miTimeOut + 1)
-        If miTimeOut > Val(CStr(miServerTO)) Then
+        miTimeOut = miTimeOut + 1
+        If miTimeOut > miServerTO Then
             oTimer.Enabled = False
             miTimeOut = 0
             oSMTP.Disconnect()
