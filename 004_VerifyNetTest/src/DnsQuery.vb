@@ -427,7 +427,6 @@ Public Class DnsQuery
         On Error Resume Next
         Dim intC As Int32
         Dim strName As String
-        Dim sPos As String
         Dim intStart As Int32 = intLoc
         Do
             ' A byte of 192 or more starts a two-byte pointer whose low six bits and the next byte
@@ -436,8 +435,7 @@ Public Class DnsQuery
                 intC = (byteData(intLoc) And 63) * 256 + byteData(intLoc + 1)
                 'Compression pointers refer to a name that appears earlier in the message
                 If intC < intStart Then
-                    sPos = getName(intC)
-                    strName = strName + sPos
+                    strName = strName + getName(intC)
                 End If
                 ' A pointer always ends the name, so only its two bytes are consumed at this
                 ' level.
